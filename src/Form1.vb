@@ -165,7 +165,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub AxOPOSScanner1_StatusUpdateEvent(ByVal sender As Object, ByVal e As _IOPOSScannerEvents_StatusUpdateEventEvent)
+    Private Sub AxOPOSScanner1_StatusUpdateEvent(ByVal sender As Object, ByVal e As _IOPOSScannerEvents_StatusUpdateEventEvent) Handles AxOPOSScanner1.StatusUpdateEvent
         ' The driver reports download progress as a status value 2100 above the percent, so 2150
         ' shows as 50%. The progress bar throws if the result falls outside 0 to 100.
         i = e.data - 2100
