@@ -28,6 +28,7 @@ Namespace AxOposScanner_CCO
 
         Private Const Success As Integer = 0, NotClaimed As Integer = 103, NoService As Integer = 104
         Private Const Illegal As Integer = 106, NoHardware As Integer = 107, NoExist As Integer = 109, Failure As Integer = 111
+        Private Const StandInVersion As Integer = 1014000
 
         Public Event DataEvent(sender As Object, e As _IOPOSScannerEvents_DataEventEvent)
         Public Event StatusUpdateEvent(sender As Object, e As _IOPOSScannerEvents_StatusUpdateEventEvent)
@@ -50,7 +51,7 @@ Namespace AxOposScanner_CCO
         Public Property AutoDisable As Boolean
         Public Property DecodeData As Boolean
         Public ReadOnly Property ControlObjectDescription As String = "OPOS Scanner stand-in control object"
-        Public ReadOnly Property ControlObjectVersion As Integer = 1014000
+        Public ReadOnly Property ControlObjectVersion As Integer = StandInVersion
 
         Public ReadOnly Property DeviceName As String
             Get
@@ -66,7 +67,7 @@ Namespace AxOposScanner_CCO
 
         Public ReadOnly Property ServiceObjectVersion As Integer
             Get
-                Return If(deviceFolder Is Nothing, 0, 1014000)
+                Return If(deviceFolder Is Nothing, 0, StandInVersion)
             End Get
         End Property
 
