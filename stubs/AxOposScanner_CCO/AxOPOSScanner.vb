@@ -148,7 +148,7 @@ Namespace AxOposScanner_CCO
         Public Function CompareFirmwareVersion(firmwareFileName As String, ByRef result As Integer) As Integer
             Dim deviceFirmware As String = Path.Combine(deviceFolder, "firmware.bin")
             If Not File.Exists(deviceFirmware) Then Return NoService
-            Dim picked(), own() As String
+            Dim picked, own As Tuple(Of String, Version)
             Try
                 picked = FirmwareHeader(firmwareFileName)
                 own = FirmwareHeader(deviceFirmware)
@@ -157,23 +157,23 @@ Namespace AxOposScanner_CCO
             End Try
             If picked Is Nothing OrElse own Is Nothing Then
                 result = 5
-            ElseIf picked(0) <> own(0) Then
+            ElseIf picked.Item1 <> own.Item1 Then
                 result = 4
             Else
-                result = 2 + Math.Sign(New Version(picked(1)).CompareTo(New Version(own(1))))
+                result = 2 + Math.Sign(picked.Item2.CompareTo(own.Item2))
             End If
             Return Success
         End Function
 
         ''' <summary>The model and version on a firmware file's first line, or Nothing when it isn't of that form.</summary>
-        Private Shared Function FirmwareHeader(firmwareFileName As String) As String()
+        Private Shared Function FirmwareHeader(firmwareFileName As String) As Tuple(Of String, Version)
             Dim firstLine As String
             Using reader As New StreamReader(firmwareFileName)
                 firstLine = reader.ReadLine()
             End Using
             Dim header() As String = If(firstLine, "").Trim().Split(" "c)
             Dim parsed As Version = Nothing
-            Return If(header.Length = 2 AndAlso Version.TryParse(header(1), parsed), header, Nothing)
+            Return If(header.Length = 2 AndAlso Version.TryParse(header(1), parsed), Tuple.Create(header(0), parsed), Nothing)
         End Function
 
         ''' <summary>Copies the file over the device's firmware in tenths, reporting 2100 + the percent done.</summary>
