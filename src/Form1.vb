@@ -44,8 +44,8 @@ Public Class Form1
             Release.Enabled = True
             Close.Enabled = False
             Claimed.Enabled = False
-            ' The device is enabled here, right after the claim. The Enable button only unlocks
-            ' the controls.
+            ' The device is enabled here, right after the claim. The Enable button enables it again
+            ' after Disable or an auto-disable, and unlocks the controls.
             AxOPOSScanner1.DeviceEnabled = True
             dStatus.Text = "Scanner claimed."
         Else
@@ -176,6 +176,7 @@ Public Class Form1
     End Sub
 
     Private Sub Enable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Enable.Click
+        AxOPOSScanner1.DeviceEnabled = True
         Enable.Enabled = False
         Release.Enabled = False
         Disable.Enabled = True
@@ -226,7 +227,7 @@ Public Class Form1
         Update_Firmware.Enabled = False
         Open_File.Enabled = False
         AxOPOSScanner1.DataEventEnabled = False
-        AxOPOSScanner1.AutoDisable = True
+        AxOPOSScanner1.DeviceEnabled = False
         dStatus.Text = "Scanner disabled."
     End Sub
 

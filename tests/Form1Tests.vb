@@ -130,9 +130,20 @@ Public Class Form1Tests
         Press("Data_Event_Enable")
         Assert.False(WaitFor(Function() Shown("dData").Text = "dropped"))
 
+        ' Disable drops what is scanned until Enable enables the device again, under the checkbox's choice.
+        autoDataEvent.Checked = True
         Press("Disable")
         Assert.Equal("Scanner disabled.", Shown("dStatus").Text)
         Assert.False(Shown("Data_Event_Enable").Enabled)
+        Scan("501 while disabled")
+        Assert.False(WaitFor(Function() Shown("dData").Text = "while disabled"))
+        Press("Enable")
+        Press("Data_Event_Enable")
+        Scan("501 second", "501 third")
+        Assert.True(WaitFor(Function() Shown("dData").Text = "second"))
+        Press("Data_Event_Enable")
+        Assert.True(WaitFor(Function() Shown("dData").Text = "third"))
+        Press("Disable")
         Assert.Null(Press("Release"))
         Assert.Equal("Scanner released", Shown("dStatus").Text)
         Press("Close")
