@@ -72,13 +72,13 @@ Public Class Form1
         ' With DecodeData on, ScanDataLabel holds the decoded label. Otherwise only the raw
         ' ScanData is filled.
         If AxOPOSScanner1.DecodeData Then
-            ScanData = AxOPOSScanner1.ScanDataLabel().ToString()
+            ScanData = AxOPOSScanner1.ScanDataLabel()
         Else
-            ScanData = AxOPOSScanner1.ScanData().ToString()
+            ScanData = AxOPOSScanner1.ScanData()
         End If
         dData.Text = ScanData
         ' Any type code not listed below leaves "0" on screen. Code 0 itself shows as "Unknown".
-        ScanType = CStr(0)
+        ScanType = "0"
         Select Case AxOPOSScanner1.ScanDataType()
             Case 101
                 ScanType = "UPCA"
