@@ -12,7 +12,7 @@ Public Class Form1
     Dim filename As String
     Dim Result As Integer
     Dim AxResult As Integer
-    Dim i As Integer
+    Dim percent As Integer
 
 
     Private Sub Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Open.Click
@@ -168,11 +168,11 @@ Public Class Form1
     Private Sub AxOPOSScanner1_StatusUpdateEvent(ByVal sender As Object, ByVal e As _IOPOSScannerEvents_StatusUpdateEventEvent) Handles AxOPOSScanner1.StatusUpdateEvent
         ' The driver reports download progress as a status value 2100 above the percent, so 2150
         ' shows as 50%. The progress bar throws if the result falls outside 0 to 100.
-        i = e.data - 2100
-        dStatus.Text = "Complete Downloading " + CStr(i) + "%"
+        percent = e.data - 2100
+        dStatus.Text = "Complete Downloading " + CStr(percent) + "%"
         ' Repaints the form at once so each percent appears before the next status event arrives.
         Update()
-        ProgressBar1.Value = i
+        ProgressBar1.Value = percent
     End Sub
 
     Private Sub Enable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Enable.Click
